@@ -224,10 +224,10 @@ Partial Class Form1
         '
         'tbrQuality
         '
-        Me.tbrQuality.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "tbrQuality", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.tbrQuality.LargeChange = 10
         Me.tbrQuality.Location = New System.Drawing.Point(112, 44)
         Me.tbrQuality.Maximum = 100
+        Me.tbrQuality.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "tbrQuality", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.tbrQuality.Name = "tbrQuality"
         Me.tbrQuality.Size = New System.Drawing.Size(264, 45)
         Me.tbrQuality.TabIndex = 4
@@ -541,9 +541,9 @@ Partial Class Form1
         '
         'numSizeY
         '
-        Me.numSizeY.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "numSizeY", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numSizeY.Location = New System.Drawing.Point(106, 18)
         Me.numSizeY.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
+        Me.numSizeY.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "numSizeY", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numSizeY.Name = "numSizeY"
         Me.numSizeY.Size = New System.Drawing.Size(77, 19)
         Me.numSizeY.TabIndex = 8
@@ -552,9 +552,9 @@ Partial Class Form1
         '
         'numSizeX
         '
-        Me.numSizeX.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "numSizeX", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numSizeX.Location = New System.Drawing.Point(6, 18)
         Me.numSizeX.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
+        Me.numSizeX.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "numSizeX", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numSizeX.Name = "numSizeX"
         Me.numSizeX.Size = New System.Drawing.Size(77, 19)
         Me.numSizeX.TabIndex = 7

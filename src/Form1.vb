@@ -485,7 +485,14 @@ Public Class Form1
 
 #Region "Form Settings"
     Private Sub Settings_Load()
+        ' Mono's Binding does not follow the settings' PropertyChanged, so the bound controls read
+        ' their values again, including those given on the command line.
+        Me.ReadBindings(Me)
         With My.Settings
+            ' Mono saves only the settings that were assigned, so each one is assigned once.
+            For Each setting As System.Configuration.SettingsProperty In .Properties
+                .Item(setting.Name) = .Item(setting.Name)
+            Next
             Me.Size = .Form_Size
             ' These numbers must match the values written by the Settings_ handlers below. Any
             ' other value leaves the designer's choice.
@@ -543,6 +550,15 @@ Public Class Form1
             ' Matched by FormatDescription, the same text saved when the encoder changes.
             Me.cboImageEncoders.SelectedIndex = Me.cboImageEncoders.FindStringExact(.cboImageEncoders)
         End With
+    End Sub
+
+    Private Sub ReadBindings(ByVal ctl As Control)
+        For Each b As Binding In ctl.DataBindings
+            b.ReadValue()
+        Next
+        For Each child As Control In ctl.Controls
+            Me.ReadBindings(child)
+        Next
     End Sub
 
     Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.SizeChanged
