@@ -29,7 +29,7 @@ Public Class Form1
     End Class
 
 #Region "プレビューのサイズを合わせる"
-    Private Sub PreviewPane_Resize(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PreviewPane_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewPane.Resize
         With PreviewPane
             ' Centres the splitter, for example width 600 and splitter 4 give 298.
             .SplitterDistance = (.Width / 2) - (.SplitterWidth / 2)
@@ -706,6 +706,13 @@ Public Class Form1
 #End Region
 
 #Region "Form Events"
+    Private Sub btnBrowseOutputDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseOutputDir.Click
+        Me.FolderBrowserDialog.SelectedPath = Me.txtOutputDir.Text
+        If Me.FolderBrowserDialog.ShowDialog(Me) = DialogResult.OK Then
+            Me.txtOutputDir.Text = Me.FolderBrowserDialog.SelectedPath
+        End If
+    End Sub
+
     Private Sub Form1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If RunConvert Then
             e.Cancel = True
