@@ -193,6 +193,8 @@ Public Class Form1
         Me.ProgressBar1.Value = 0
         ' ResizeImage and the encoder options are read from the controls for every file. Locking
         ' them keeps the whole batch on one set of settings.
+        ' The slider reads as disabled while its group is, so its own state is taken first.
+        Dim blnQuality As Boolean = Me.tbrQuality.Enabled
         Me.grpSettings.Enabled = False
         Me.chkCancel.Enabled = True
         Me.btnCreateShortcut.Enabled = False
@@ -274,7 +276,7 @@ Public Class Form1
                     Dim params As New List(Of System.Drawing.Imaging.EncoderParameter)
                     ' The slider is enabled only when the selected encoder lists a Quality
                     ' parameter, so its Enabled state decides whether quality is sent.
-                    If (Me.tbrQuality.Enabled) Then
+                    If (blnQuality) Then
                         params.Add(New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, Me.tbrQuality.Value))
                     End If
 
