@@ -439,14 +439,16 @@ Public Class Form1
         Me.cboImageEncoders.DisplayMember = "FormatDescription"
         Me.lblQuality.DataBindings.Add(New Binding("Text", Me.tbrQuality, "value"))
 
-        Me.chkBackup.DataBindings.Add(New Binding("Enabled", Me.optOutputOverwrite, "Checked"))
+        ' Enabled only follows the option. Mono validates every control when the window is asked
+        ' to close, which during a batch, with the group disabled, would clear the option.
+        Me.chkBackup.DataBindings.Add(New Binding("Enabled", Me.optOutputOverwrite, "Checked", False, DataSourceUpdateMode.Never))
 
-        Me.optOutputSameDirBefore.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked"))
-        Me.optOutputSameDirAfter.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked"))
-        Me.txtOutputSameDirFix.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked"))
+        Me.optOutputSameDirBefore.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked", False, DataSourceUpdateMode.Never))
+        Me.optOutputSameDirAfter.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked", False, DataSourceUpdateMode.Never))
+        Me.txtOutputSameDirFix.DataBindings.Add(New Binding("Enabled", Me.optOutputSameDir, "Checked", False, DataSourceUpdateMode.Never))
 
-        Me.txtOutputDir.DataBindings.Add(New Binding("Enabled", Me.optOutputDir, "Checked"))
-        Me.btnBrowseOutputDir.DataBindings.Add(New Binding("Enabled", Me.optOutputDir, "Checked"))
+        Me.txtOutputDir.DataBindings.Add(New Binding("Enabled", Me.optOutputDir, "Checked", False, DataSourceUpdateMode.Never))
+        Me.btnBrowseOutputDir.DataBindings.Add(New Binding("Enabled", Me.optOutputDir, "Checked", False, DataSourceUpdateMode.Never))
 
         Me.cboPreviewRatio.DataBindings.Add(New Binding("Enabled", Me.optPreviewRatio, "Checked"))
 
