@@ -6,11 +6,6 @@ Public Class ConversionRulesTests
         End Using
     End Function
 
-    Private Shared Sub SetBox(ByVal form As Form1, ByVal width As Integer, ByVal height As Integer)
-        Part(form, "numSizeX").Value = width
-        Part(form, "numSizeY").Value = height
-    End Sub
-
     <Fact>
     Public Sub ResizeImage_ZeroSizeKeepsTheSourceOrScalesByTheOtherSizeInEitherDirection()
         Using form As Form1 = OpenForm()

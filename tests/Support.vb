@@ -53,6 +53,12 @@ Friend Module Support
         Return GetType(Form1).GetProperty(name, Hidden Or BindingFlags.Public).GetValue(form)
     End Function
 
+    ''' <summary>Types the size box, as the user fills numSizeX and numSizeY.</summary>
+    Sub SetBox(ByVal form As Form1, ByVal width As Integer, ByVal height As Integer)
+        Part(form, "numSizeX").Value = width
+        Part(form, "numSizeY").Value = height
+    End Sub
+
     Function Descendants(Of T As Control)(ByVal root As Control) As IEnumerable(Of T)
         Return root.Controls.OfType(Of T)().Concat(root.Controls.Cast(Of Control)().SelectMany(Function(c) Descendants(Of T)(c)))
     End Function
@@ -82,7 +88,7 @@ Friend Module Support
     Friend Class Answerer
         Implements IDisposable
         Public ReadOnly Messages As New List(Of String)
-        Public WhenShown As Action(Of Form)
+        Private ReadOnly WhenShown As Action(Of Form)
         Private ReadOnly Answered As New HashSet(Of Form)
         Private WithEvents Clock As New Timer With {.Interval = 20}
 
@@ -94,8 +100,8 @@ Friend Module Support
         Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
             For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
                 If Not TypeOf f Is Form1 AndAlso f.Visible Then
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
                     If Me.Answered.Add(f) Then
+                        Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
                         Me.Messages.Add(If(text Is Nothing, f.Text, text.GetValue(f)))
                     End If
                     If Me.WhenShown Is Nothing Then

@@ -6,8 +6,7 @@ Public Class WindowTests
         Dim a As String = MakeImage(Path.Combine(dir, "a.png"), 800, 600)
         Dim b As String = MakeImage(Path.Combine(dir, "f", "sub", "b.png"), 400, 200)
         Using form As Form1 = OpenForm()
-            Part(form, "numSizeX").Value = 200
-            Part(form, "numSizeY").Value = 0
+            SetBox(form, 200, 0)
 
             Assert.Equal(DragDropEffects.Move, Drop(form, a, Path.Combine(dir, "f")))
 
@@ -30,8 +29,7 @@ Public Class WindowTests
         Dim a As String = MakeImage(Path.Combine(dir, "a.png"), 800, 600)
         Dim b As String = MakeImage(Path.Combine(dir, "b.png"), 400, 200)
         Using form As Form1 = OpenForm()
-            Part(form, "numSizeX").Value = 200
-            Part(form, "numSizeY").Value = 0
+            SetBox(form, 200, 0)
             Part(form, "chkOnlyPreview").Checked = True
 
             Drop(form, Path.Combine(dir, "0.txt"), a, b)
@@ -46,8 +44,7 @@ Public Class WindowTests
     Public Sub PreviewIsShownAtFullSizeFittedOrAtTheGivenRatioAndBothPanesScrollTogether()
         Dim dir As String = NewFolder()
         Using form As Form1 = OpenForm()
-            Part(form, "numSizeX").Value = 560
-            Part(form, "numSizeY").Value = 0
+            SetBox(form, 560, 0)
             Part(form, "chkOnlyPreview").Checked = True
             Drop(form, MakeImage(Path.Combine(dir, "a.png"), 640, 480))
             Dim pane As SplitContainer = Part(form, "PreviewPane")
@@ -120,8 +117,7 @@ Public Class WindowTests
         Dim b As String = MakeImage(Path.Combine(dir, "b.png"), 800, 600)
         Dim existing As String = MakeImage(Path.Combine(dir, "a_resize.JPG"), 10, 10)
         Using form As Form1 = OpenForm(), answerer As New Answerer()
-            Part(form, "numSizeX").Value = 100
-            Part(form, "numSizeY").Value = 0
+            SetBox(form, 100, 0)
             Part(form, "chkOverWriteDestFile").Checked = False
 
             Drop(form, a, b)
