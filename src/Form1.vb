@@ -127,8 +127,15 @@ Public Class Form1
         ' While this is True, FormClosing cancels any close, because DoEvents inside the loop can
         ' deliver a close request mid-batch.
         RunConvert = True
-        ConvertFiles2(ListFiles(strFiles, ""))
-        RunConvert = False
+        Try
+            ConvertFiles2(ListFiles(strFiles, ""))
+        Catch ex As Exception
+            ' A file or folder that cannot be listed, or an empty output folder, ends the drop
+            ' with a message as an error in the batch does.
+            MessageBox.Show(Me, "エラー：" + ex.Message)
+        Finally
+            RunConvert = False
+        End Try
     End Sub
 
     ''' <summary>

@@ -171,16 +171,25 @@ Public Class WindowTests
                 tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(node) node.Text = "Personal")
                 Descendants(Of Button)(dialog).Single(Function(button) button.Text = "OK").PerformClick()
             End Sub
-        Using form As Form1 = OpenForm(), answerer As New Answerer(choose)
+        Using form As Form1 = OpenForm()
             Part(form, "optOutputDir").Checked = True
+            Part(form, "txtOutputDir").Text = ""
+            Using answerer As New Answerer()
+                Drop(form, Path.Combine(dir, "in"))
+                Assert.StartsWith("エラー：", answerer.Messages.Single())
+            End Using
             Part(form, "txtOutputDir").Text = dir
 
-            Part(form, "btnBrowseOutputDir").PerformClick()
+            Using answerer As New Answerer(choose)
+                Part(form, "btnBrowseOutputDir").PerformClick()
+            End Using
             Assert.Equal(chosen, Part(form, "txtOutputDir").Text)
             Assert.Equal(chosen, Settings()("txtOutputDir"))
 
             Drop(form, Path.Combine(dir, "in"))
             Assert.True(File.Exists(Path.Combine(chosen, "in", "sub", "b.JPG")))
+            form.Close()
+            Assert.True(form.IsDisposed)
         End Using
     End Sub
 End Class
