@@ -242,11 +242,6 @@ Public Class Form1
                 End If
             Catch ex As Exception
 
-            Finally
-                If Not (fsIn Is Nothing) Then
-                    fsIn.Close()
-                    fsIn = Nothing
-                End If
             End Try
             Try
                 If Not (pictSrc Is Nothing) Then
@@ -266,8 +261,16 @@ Public Class Form1
                         "拡縮率: " + String.Format("{0:###%}x{1:###%}", rateX, rateY)
                     End If
 
-                    Me.pictSrc.Image = pictSrc.Clone()
+                    ' The previews are copies, so they need neither the images nor the streams
+                    ' that are released below, and the ones they replace are released here.
+                    If Not (Me.pictSrc.Image Is Nothing) Then
+                        Me.pictSrc.Image.Dispose()
+                    End If
+                    Me.pictSrc.Image = New Bitmap(pictSrc)
                     Me.ToolTip.SetToolTip(Me.pictSrc, strSrcInfo)
+                    If Not (Me.pictDst.Image Is Nothing) Then
+                        Me.pictDst.Image.Dispose()
+                    End If
                     Me.pictDst.Image = Nothing
                     Me.ToolTip.SetToolTip(Me.pictDst, String.Empty)
 
@@ -319,7 +322,9 @@ Public Class Form1
                         fsOut.Seek(0, SeekOrigin.Begin)
                         ' The destination preview is decoded from the written stream, so it shows
                         ' the encoded result rather than the resized bitmap.
-                        Me.pictDst.Image = Image.FromStream(fsOut)
+                        Using imgOut As Image = Image.FromStream(fsOut)
+                            Me.pictDst.Image = New Bitmap(imgOut)
+                        End Using
                         Me.ToolTip.SetToolTip(Me.pictDst, strDstInfo)
                     End If
                 End If
@@ -330,6 +335,18 @@ Public Class Form1
                 If Not (fsOut Is Nothing) Then
                     fsOut.Close()
                     fsOut = Nothing
+                End If
+                ' The source image reads from its stream until it has been resized, so both are
+                ' released only now.
+                If Not (diSrc Is Nothing) Then
+                    diSrc.Dispose()
+                End If
+                If Not (pictSrc Is Nothing) Then
+                    pictSrc.Dispose()
+                End If
+                If Not (fsIn Is Nothing) Then
+                    fsIn.Close()
+                    fsIn = Nothing
                 End If
                 Me.ChangePreviewSize(Me.pictSrc)
                 Me.ChangePreviewSize(Me.pictDst)

@@ -19,6 +19,11 @@ Public Class WindowTests
             Assert.Equal("ファイル名: " + b + vbCrLf + "サイズ: 400x200" + vbCrLf + "SPI: None (GDI+)", Part(form, "ToolTip").GetToolTip(Part(form, "pictSrc")))
             Assert.Equal("サイズ: 200x100" + vbCrLf + "拡縮率: 50%", Part(form, "ToolTip").GetToolTip(Part(form, "pictDst")))
             Assert.True(Part(form, "grpSettings").Enabled)
+
+            Dim shown As Image() = {Part(form, "pictSrc").Image, Part(form, "pictDst").Image}
+            Part(form, "chkOverWriteDestFile").Checked = True
+            Drop(form, a)
+            Assert.All(shown, Sub(replaced) Assert.Throws(Of ArgumentException)(Function() replaced.Width))
         End Using
     End Sub
 
