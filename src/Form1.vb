@@ -228,7 +228,7 @@ Public Class Form1
                 Dim plugin As SpiMngx.ImagePlugin = pluginMgr.QueryImagePlugin(strFrom)
                 If Not (plugin Is Nothing) Then
                     Dim barSrc As Byte() = Nothing
-                    ReDim barSrc(fsIn.Length)
+                    ReDim barSrc(fsIn.Length - 1)
                     fsIn.Read(barSrc, 0, fsIn.Length)
                     pictSrc = plugin.GetPicture(barSrc, 0)
                     strSrcInfo = "ファイル名: " + strFrom + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
@@ -451,6 +451,7 @@ Public Class Form1
             g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         End If
         g.DrawImage(imgSrc, 0, 0, intDstWidth, intDstHeight)
+        g.Dispose()
         Return imgDst
     End Function
 
