@@ -231,13 +231,13 @@ Public Class Form1
                     ReDim barSrc(fsIn.Length - 1)
                     fsIn.Read(barSrc, 0, fsIn.Length)
                     pictSrc = plugin.GetPicture(barSrc, 0)
-                    strSrcInfo = "ファイル名: " + strFrom + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
-                        "サイズ: " + pictSrc.Width.ToString() + "x" + pictSrc.Height.ToString() + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
+                    strSrcInfo = "ファイル名: " + strFrom + vbCrLf + _
+                        "サイズ: " + pictSrc.Width.ToString() + "x" + pictSrc.Height.ToString() + vbCrLf + _
                         "SPI: " + CType(plugin, SpiMngx.SusiePlugin).SpiPath
                 Else
                     pictSrc = Image.FromStream(fsIn)
-                    strSrcInfo = "ファイル名: " + strFrom + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
-                        "サイズ: " + pictSrc.Width.ToString() + "x" + pictSrc.Height.ToString() + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
+                    strSrcInfo = "ファイル名: " + strFrom + vbCrLf + _
+                        "サイズ: " + pictSrc.Width.ToString() + "x" + pictSrc.Height.ToString() + vbCrLf + _
                         "SPI: None (GDI+)"
                 End If
             Catch ex As Exception
@@ -253,11 +253,11 @@ Public Class Form1
                     ' while 800x600 to 400x600 shows "50%x100%".
                     If (CInt(rateX * 100) = CInt(rateY * 100)) Then
                         strDstInfo = _
-                        "サイズ: " + diSrc.Width.ToString() + "x" + diSrc.Height.ToString() + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
+                        "サイズ: " + diSrc.Width.ToString() + "x" + diSrc.Height.ToString() + vbCrLf + _
                         "拡縮率: " + String.Format("{0:###%}", rateX)
                     Else
                         strDstInfo = _
-                        "サイズ: " + diSrc.Width.ToString() + "x" + diSrc.Height.ToString() + Char.ConvertFromUtf32(13) + Char.ConvertFromUtf32(10) + _
+                        "サイズ: " + diSrc.Width.ToString() + "x" + diSrc.Height.ToString() + vbCrLf + _
                         "拡縮率: " + String.Format("{0:###%}x{1:###%}", rateX, rateY)
                     End If
 
