@@ -218,7 +218,6 @@ Public Class Form1
             Dim strDstInfo As String = String.Empty
             Dim fsIn As FileStream = Nothing
             Dim fsOut As FileStream = Nothing
-            Dim fnDst As String = String.Empty
             ' If no plugin or GDI+ can read the file, the empty Catch leaves pictSrc as Nothing.
             ' The file is then skipped below and still counts toward progress.
             Try
